@@ -68,7 +68,7 @@ Class App
         Dim i As Integer
         For i = 0 To 13
             ' Bits 0 to 6 end up on and bits 7 to 13 off.
-            newBitArray(i) = CBool(i < 7)
+            newBitArray(i) = i < 7
         Next i
 
         Dim value As String
